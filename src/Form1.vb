@@ -34,9 +34,8 @@ Public Class Form1
             ' MonthNth and YearNth REcurrenceTypes are Nth day values, not types
             If Not oItem.Equals(RecurrenceType.MonthNth) _
                             AndAlso Not oItem.Equals(RecurrenceType.YearNth) Then
-                ' Each item's DataValue is the boxed enum value, which is what the OneTime check
-                ' below compares against.
-                iItem = mvlRecurrenceType.ValueListItems.Add(oItem)
+                ' Each item's DataValue is the Integer that the RecurrenceType columns hold.
+                iItem = mvlRecurrenceType.ValueListItems.Add(CInt(oItem), oItem.ToString())
                 ' Change name of One Time RecurrenceType to One time
                 If iItem.DataValue = RecurrenceType.OneTime Then
                     iItem.DisplayText = "One time"

@@ -65,30 +65,21 @@ Namespace Infragistics.Win
     End Class
 
     Public Class ValueListItem
-        Private mstrDisplayText As String
-
-        Friend Sub New(dataValue As Object)
+        Friend Sub New(dataValue As Object, displayText As String)
             Me.DataValue = dataValue
+            Me.DisplayText = displayText
         End Sub
 
         Public Property DataValue As Object
 
-        ''' <summary>The DataValue as text until it is set.</summary>
         Public Property DisplayText As String
-            Get
-                Return If(mstrDisplayText, DataValue.ToString())
-            End Get
-            Set(value As String)
-                mstrDisplayText = value
-            End Set
-        End Property
     End Class
 
     Public Class ValueListItemsCollection
         Inherits Collection(Of ValueListItem)
 
-        Public Overloads Function Add(dataValue As Object) As ValueListItem
-            Dim item As New ValueListItem(dataValue)
+        Public Overloads Function Add(dataValue As Object, displayText As String) As ValueListItem
+            Dim item As New ValueListItem(dataValue, displayText)
             MyBase.Add(item)
             Return item
         End Function
@@ -97,9 +88,9 @@ Namespace Infragistics.Win
     Public Class ValueList
         Public ReadOnly Property ValueListItems As New ValueListItemsCollection
 
-        ''' <summary>The item whose DataValue, converted to the type of value, equals value.</summary>
+        ''' <summary>The item whose DataValue equals value.</summary>
         Friend Function Find(value As Object) As ValueListItem
-            Return ValueListItems.FirstOrDefault(Function(item) Object.Equals(Convert.ChangeType(item.DataValue, value.GetType()), value))
+            Return ValueListItems.FirstOrDefault(Function(item) Object.Equals(item.DataValue, value))
         End Function
     End Class
 

@@ -72,7 +72,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub PatternListLeavesOutNthTypesAndMatchesIntegers()
         Dim items = grdReports.DisplayLayout.Bands(0).Columns("RecurrenceType").ValueList.ValueListItems
-        Assert.Equal({0, 1, 2, 3, 4, 5, 7}, items.Select(Function(item) CInt(item.DataValue)))
+        Assert.Equal(New Object() {0, 1, 2, 3, 4, 5, 7}, items.Select(Function(item) item.DataValue))
 
         Row("bandSettingDetails")("RecurrenceType") = 7
         Assert.Equal("Yearly", Cell("bandSettingDetails", "RecurrenceType").Text)
