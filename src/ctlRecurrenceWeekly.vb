@@ -93,15 +93,14 @@ Public Class ctlRecurrenceWeekly
                     End If
             End Select
 
-            ' The literals 1 and 99 mirror MinValue and MaxValue in the designer and must change
-            ' with them. Button states are refreshed only after a click, not when UpdateUI sets
-            ' the value or the user types one.
-            If numWeeks.Value = 1 Then
+            ' Button states are refreshed only after a click, not when UpdateUI sets the value or
+            ' the user types one.
+            If numWeeks.Value = numWeeks.MinValue Then
 
                 numWeeks.ButtonsRight("AddValue").Enabled = True
                 numWeeks.ButtonsRight("DecreaseValue").Enabled = False
 
-            ElseIf numWeeks.Value = 99 Then
+            ElseIf numWeeks.Value = numWeeks.MaxValue Then
 
                 numWeeks.ButtonsRight("AddValue").Enabled = False
                 numWeeks.ButtonsRight("DecreaseValue").Enabled = True
