@@ -71,7 +71,7 @@ Public Class Form1
         Dim drDataKey As DataRow
         drDataKey = dsReport.Tables("bandSettingDetails").NewRow
         drDataKey("ScheduleID") = 1
-        drDataKey("RecurrenceType") = 4
+        drDataKey("RecurrenceType") = RecurrenceType.Weekly
         drDataKey("StartDate") = "6/16/2016"
         drDataKey("EndDate") = "6/18/2016"
         drDataKey("RunTime") = "08:18:42"
@@ -106,7 +106,7 @@ Public Class Form1
 
         drDataKey = dsReport.Tables("bandScheduleType").NewRow()
         drDataKey("ScheduleID") = 1
-        drDataKey("RecurrenceType") = 4
+        drDataKey("RecurrenceType") = RecurrenceType.Weekly
         drDataKey("StartDate") = "6/16/2016"
         drDataKey("EndDate") = "6/18/2016"
         drDataKey("RunTime") = "08:18:42"
